@@ -23,6 +23,7 @@ http {
     fastcgi_temp_path $RUN;
     server {
         listen 127.0.0.1:$PORT;
+        charset utf-8;
         root $SITE;
         location / {
             include /etc/nginx/fastcgi_params;

@@ -82,7 +82,7 @@ Namespace Telerik.Web.UI
 
     ''' <summary>Renders its tabs' text, the selected tab marked.</summary>
     Public Class RadTabStrip
-        Inherits WebControl
+        Inherits Panel
 
         Public Property Orientation As TabStripOrientation
         Public Property SelectedIndex As Integer
@@ -90,12 +90,6 @@ Namespace Telerik.Web.UI
         Public Property Skin As String
         Public Property CausesValidation As Boolean
         Public ReadOnly Property Tabs As New RadTabCollection()
-
-        Protected Overrides ReadOnly Property TagKey As HtmlTextWriterTag
-            Get
-                Return HtmlTextWriterTag.Div
-            End Get
-        End Property
 
         Protected Overrides Sub RenderContents(writer As HtmlTextWriter)
             For index As Integer = 0 To Tabs.Count - 1
@@ -113,15 +107,9 @@ Namespace Telerik.Web.UI
 
     ''' <summary>Renders only the page view at SelectedIndex.</summary>
     Public Class RadMultiPage
-        Inherits WebControl
+        Inherits Panel
 
         Public Property SelectedIndex As Integer
-
-        Protected Overrides ReadOnly Property TagKey As HtmlTextWriterTag
-            Get
-                Return HtmlTextWriterTag.Div
-            End Get
-        End Property
 
         Protected Overrides Sub RenderContents(writer As HtmlTextWriter)
             Dim pageViews = Controls.OfType(Of RadPageView)().ToList()
