@@ -818,8 +818,8 @@ Namespace ASP
             ctrl.ApplyStyleSheetSkin(Me)
             ctrl.ID = "SaveButton"
             ctrl.CssClass = "stLink2"
-            ' There is no "return" before the call, so the result of updateStatus is discarded and
-            ' the postback always goes ahead after it runs.
+            ' There is no "return" before the call, so the result of updateStatus is discarded. The
+            ' postback goes ahead after it runs unless client validation stops it.
             ctrl.OnClientClick = "updateStatus();"
             Dim parser As IParserAccessor = ctrl
             parser.AddParsedSubObject(__BuildControl__control45())
