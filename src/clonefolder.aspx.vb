@@ -1094,9 +1094,8 @@ Namespace ASP
         <DebuggerNonUserCode()>
         Protected Overrides Sub FrameworkInitialize()
             MyBase.FrameworkInitialize()
-            ' The string resource pointer must be set before the control tree is built. The render
-            ' method later reads the script text from it by offset, and that text would be
-            ' unavailable if this call came after the tree.
+            ' The string resource pointer is set before the control tree is built. The render
+            ' method of RadCodeBlock1 later reads the head script from it by offset.
             Me.SetStringResourcePointer(__stringResource, 0)
             __BuildControlTree(Me)
             Me.AddWrappedFileDependencies(__fileDependencies)
